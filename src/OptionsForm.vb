@@ -1,0 +1,8 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' Empty partial half; the label and layout come from InitializeComponent.
+''' </summary>
+Public Class OptionsForm
+
+End Class
