@@ -1,0 +1,17 @@
+Namespace My
+
+    ''' <summary>
+    ''' The project's half of My.Application: the compiler's half holds Sub Main and runs this.
+    ''' </summary>
+    Partial Friend Class MyApplication
+
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.SaveMySettingsOnExit = True
+        End Sub
+
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.HTMLLiveView.TabControlForm
+        End Sub
+    End Class
+End Namespace
