@@ -1,0 +1,87 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's start, its settings file, its dialogs and its exit.
+''' </summary>
+Public Class StartTests
+    Inherits FormTest
+
+    <Fact>
+    Public Sub StartShowsTheMainWindowWithTheVersion()
+        Dim Title As String = Nothing
+        Later(Sub()
+                  Title = OpenForm(Of TabControlForm)().Text
+                  OpenForm(Of TabControlForm)().Close()
+              End Sub)
+        Call New HTMLLiveView.My.MyApplication().Run(New String() {})
+        Assert.Equal("HTML Live View - V.3A", Title)
+    End Sub
+
+    <Fact>
+    Public Sub ExitEndsTheProgram()
+        Dim Watchdog As Timer = Nothing
+        Later(Sub()
+                  Watchdog = Later(AddressOf OpenForm(Of TabControlForm)().Close, 5000)
+                  OpenForm(Of TabControlForm)().ExitToolStripMenuItem.PerformClick()
+              End Sub)
+        Call New HTMLLiveView.My.MyApplication().Run(New String() {})
+        Assert.True(Watchdog.Enabled, "the program was still running 5 s after Exit")
+        Watchdog.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a style sheet in a new main window started in Folder and returns its editor box.
+    ''' </summary>
+    Private Function BoxOpenedIn(ByVal Folder As String) As RichTextBox
+        Dim Sheet As String = IO.Path.Combine(Folder, "a.css")
+        IO.File.WriteAllText(Sheet, "p { }")
+        Dim Previous As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Folder
+        Try
+            Dim Main As New TabControlForm
+            Main.Show()
+            ChooseFile(Main.OpenToolStripMenuItem, Sheet)
+            Return DirectCast(Main.FilesTabControl.TabPages(0).Controls(0), RichTextBox)
+        Finally
+            Environment.CurrentDirectory = Previous
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub SettingsFileGivesTheColoursAndWordWrapOfNewBoxes()
+        Dim Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+
+        Dim Box As RichTextBox = BoxOpenedIn(Folder)
+        Assert.Equal({Color.White.ToArgb(), Color.Black.ToArgb()}, {Box.BackColor.ToArgb(), Box.ForeColor.ToArgb()})
+        Assert.True(Box.WordWrap)
+
+        IO.File.WriteAllLines(IO.Path.Combine(Folder, "ProgramSettings.txt"), {"Yellow", "NoSuchColour", "False"})
+        Box = BoxOpenedIn(Folder)
+        Assert.Equal({Color.Yellow.ToArgb(), 0}, {Box.BackColor.ToArgb(), Box.ForeColor.ToArgb()})
+        Assert.False(Box.WordWrap)
+    End Sub
+
+    Private Sub ClickOpensDialog(ByVal Item As Func(Of TabControlForm, ToolStripMenuItem), ByVal Dialog As Type)
+        Dim Main As New TabControlForm
+        Main.Show()
+        Dim Shown As Form = Nothing, Modal As Boolean
+        Later(Sub()
+                  Shown = Application.OpenForms.Cast(Of Form)().First(Function(f) f.GetType() Is Dialog)
+                  Modal = Shown.Modal
+                  Shown.Close()
+              End Sub)
+        Item(Main).PerformClick()
+        Assert.True(Modal)
+        Assert.Equal("Under Construction", Shown.Controls(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub HelpOpensItsDialog()
+        ClickOpensDialog(Function(Main) Main.HelpToolStripMenuItem1, GetType(HelpForm))
+    End Sub
+
+    <Fact>
+    Public Sub OptionsOpensItsDialog()
+        ClickOpensDialog(Function(Main) Main.OptionsToolStripMenuItem, GetType(OptionsForm))
+    End Sub
+End Class
