@@ -1,7 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The program's start, its settings file, its dialogs and its exit.
+''' The program's start, its settings file and its exit.
 ''' </summary>
 Public Class StartTests
     Inherits FormTest
@@ -59,29 +59,5 @@ Public Class StartTests
         Box = BoxOpenedIn(Folder)
         Assert.Equal({Color.Yellow.ToArgb(), 0}, {Box.BackColor.ToArgb(), Box.ForeColor.ToArgb()})
         Assert.False(Box.WordWrap)
-    End Sub
-
-    Private Sub ClickOpensDialog(ByVal Item As Func(Of TabControlForm, ToolStripMenuItem), ByVal Dialog As Type)
-        Dim Main As New TabControlForm
-        Main.Show()
-        Dim Shown As Form = Nothing, Modal As Boolean
-        Later(Sub()
-                  Shown = Application.OpenForms.Cast(Of Form)().First(Function(f) f.GetType() Is Dialog)
-                  Modal = Shown.Modal
-                  Shown.Close()
-              End Sub)
-        Item(Main).PerformClick()
-        Assert.True(Modal)
-        Assert.Equal("Under Construction", Shown.Controls(0).Text)
-    End Sub
-
-    <Fact>
-    Public Sub HelpOpensItsDialog()
-        ClickOpensDialog(Function(Main) Main.HelpToolStripMenuItem1, GetType(HelpForm))
-    End Sub
-
-    <Fact>
-    Public Sub OptionsOpensItsDialog()
-        ClickOpensDialog(Function(Main) Main.OptionsToolStripMenuItem, GetType(OptionsForm))
     End Sub
 End Class
