@@ -108,7 +108,7 @@ Public Class TabControlForm
             TextBox.Text &= vbTab & "<title> </title>" & vbNewLine
             ' For a page "C:\site\index.html" this links "indexstyle.css", the same name
             ' SetupHTMLProject gives the sheet it creates.
-            TextBox.Text &= "<link rel=""stylesheet"" type=""text/css"" href=""" & IO.Path.GetFileNameWithoutExtension(Files(CurrentIndex)) & "style.css"" />" & vbNewLine
+            TextBox.Text &= "<link rel=""stylesheet"" type=""text/css"" href=""" & IO.Path.GetFileNameWithoutExtension(Files(Files.Count - 1)) & "style.css"" />" & vbNewLine
             TextBox.Text &= "</head>" & vbNewLine
             TextBox.Text &= "<body>" & vbNewLine
             TextBox.Text &= vbTab & vbNewLine
@@ -167,10 +167,10 @@ Public Class TabControlForm
         'Adds a matching CSS style sheet to a new HTML file.
         If IO.Path.GetExtension(Files(CurrentIndex)) = ".html" Then
             Dim FileName As String = IO.Path.GetFileNameWithoutExtension(Files(CurrentIndex))
-            ' Keeps everything before the last backslash, so "C:\site\index.html" gives
-            ' "C:\site\indexstyle.css".
-            Dim PathName As String = Files(CurrentIndex).Substring(0, Files(CurrentIndex).LastIndexOf("\"))
-            Dim CSSFile As String = PathName & "\" & FileName & "style.css"
+            ' Keeps everything before the last directory separator, so "C:\site\index.html" gives
+            ' "C:\site\indexstyle.css", and "/site/index.html" gives "/site/indexstyle.css".
+            Dim PathName As String = Files(CurrentIndex).Substring(0, Files(CurrentIndex).LastIndexOf(IO.Path.DirectorySeparatorChar))
+            Dim CSSFile As String = PathName & IO.Path.DirectorySeparatorChar & FileName & "style.css"
             Files.Add(CSSFile)
             NewPage(Files(Files.Count - 1), True)
             CurrentIndex = FilesTabControl.TabPages.Count - 1
@@ -203,7 +203,7 @@ Public Class TabControlForm
             For i As Integer = 0 To RichTextBoxes.Count - 1
                 'Force full refresh of control to allow initial intellisense to resolve properly.
                 CurrentIndex = i
-                RichTextBoxes(i).Text &= ""
+                TextBox_TextChanged(RichTextBoxes(i), EventArgs.Empty)
             Next
             ' Leaves the last added tab current and selected.
             CurrentIndex = FilesTabControl.TabPages.Count - 1
@@ -228,7 +228,7 @@ Public Class TabControlForm
             For i As Integer = 0 To RichTextBoxes.Count - 1
                 'Force full refresh of control to allow initial intellisense to resolve properly.
                 CurrentIndex = i
-                RichTextBoxes(i).Text &= ""
+                TextBox_TextChanged(RichTextBoxes(i), EventArgs.Empty)
             Next
             CurrentIndex = FilesTabControl.TabPages.Count - 1
             FilesTabControl.SelectedIndex = CurrentIndex
@@ -306,6 +306,9 @@ Public Class TabControlForm
             Files.RemoveAt(CurrentIndex)
             RichTextBoxes.RemoveAt(CurrentIndex)
             WebBrowsers.RemoveAt(CurrentIndex)
+            ' Focus leaves the page first: under Mono, removing the page that holds the focused
+            ' box throws before the selection, and with it CurrentIndex, moves on.
+            FilesTabControl.Focus()
             FilesTabControl.TabPages.RemoveAt(CurrentIndex)
             If FilesTabControl.TabPages.Count = 0 Then
                 FilesTabControl.Visible = False
