@@ -27,14 +27,17 @@ Friend Module FormDriver
     End Function
 
     ''' <summary>
-    ''' Clicks Item and answers the file dialog it opens: types Path and presses Save or Open, or
-    ''' presses Cancel when Path is Nothing.
+    ''' Clicks Item and answers the file dialog it opens: types Path and presses Save or Open (and
+    ''' OK to replace an existing file), or presses Cancel when Path is Nothing.
     ''' </summary>
     Friend Sub ChooseFile(ByVal Item As ToolStripMenuItem, ByVal Path As String)
         Later(Sub()
                   Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text = "Choose a file to save to.")
                   If Path IsNot Nothing Then Find(Of ComboBox)(Dialog, Function(c) c.Text = "*.html").Text = Path
-                  Find(Of Button)(Dialog, Function(b) If(Path Is Nothing, b.Text = "Cancel", b.Text = "Save" OrElse b.Text = "Open")).PerformClick()
+                  Dim Press As Button = Find(Of Button)(Dialog, Function(b) If(Path Is Nothing, b.Text = "Cancel", b.Text = "Save" OrElse b.Text = "Open"))
+                  ' Saving over a file first asks whether to replace it.
+                  If Press.Text = "Save" AndAlso IO.File.Exists(Path) Then Later(Sub() Find(Of Button)(Application.OpenForms.Cast(Of Form)().Last(), Function(b) b.Text = "OK").PerformClick())
+                  Press.PerformClick()
               End Sub)
         Item.PerformClick()
     End Sub
