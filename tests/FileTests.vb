@@ -5,7 +5,6 @@
 Public Class FileTests
     Inherits FormTest
 
-    Private ReadOnly Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
     Private ReadOnly Main As New TabControlForm
 
     Public Sub New()
@@ -43,6 +42,7 @@ Public Class FileTests
         Assert.False(Main.FilesTabControl.Visible)
         Assert.Empty(IO.Directory.GetFiles(Folder))
     End Sub
+
     <Fact>
     Public Sub SecondNewLinksItsOwnSheet()
         ChooseFile(Main.NewToolStripMenuItem, PathOf("index.html"))

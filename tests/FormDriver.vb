@@ -44,10 +44,13 @@ Friend Module FormDriver
 End Module
 
 ''' <summary>
-''' Closes every window a test left open, so that the next test starts with none.
+''' Gives each test a new empty folder, and closes every window it left open, so that the next
+''' test starts with none.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
+
+    Protected ReadOnly Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToArray()

@@ -32,7 +32,7 @@ Public Class StartTests
     ''' <summary>
     ''' Opens a style sheet in a new main window started in Folder and returns its editor box.
     ''' </summary>
-    Private Function BoxOpenedIn(ByVal Folder As String) As RichTextBox
+    Private Function BoxOpenedInFolder() As RichTextBox
         Dim Sheet As String = IO.Path.Combine(Folder, "a.css")
         IO.File.WriteAllText(Sheet, "p { }")
         Dim Previous As String = Environment.CurrentDirectory
@@ -49,14 +49,12 @@ Public Class StartTests
 
     <Fact>
     Public Sub SettingsFileGivesTheColoursAndWordWrapOfNewBoxes()
-        Dim Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
-
-        Dim Box As RichTextBox = BoxOpenedIn(Folder)
+        Dim Box As RichTextBox = BoxOpenedInFolder()
         Assert.Equal({Color.White.ToArgb(), Color.Black.ToArgb()}, {Box.BackColor.ToArgb(), Box.ForeColor.ToArgb()})
         Assert.True(Box.WordWrap)
 
         IO.File.WriteAllLines(IO.Path.Combine(Folder, "ProgramSettings.txt"), {"Yellow", "NoSuchColour", "False"})
-        Box = BoxOpenedIn(Folder)
+        Box = BoxOpenedInFolder()
         Assert.Equal({Color.Yellow.ToArgb(), 0}, {Box.BackColor.ToArgb(), Box.ForeColor.ToArgb()})
         Assert.False(Box.WordWrap)
     End Sub
