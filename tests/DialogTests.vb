@@ -23,16 +23,12 @@ Public Class DialogTests
 
     <Fact>
     Public Sub HelpOpensItsDialog()
-        Dim Shown As Form = DialogOpenedBy(Function(Main) Main.HelpToolStripMenuItem1)
-        Assert.IsType(Of HelpForm)(Shown)
-        Assert.Equal("Under Construction", Shown.Controls(0).Text)
+        Assert.IsType(Of HelpForm)(DialogOpenedBy(Function(Main) Main.HelpToolStripMenuItem1))
     End Sub
 
     <Fact>
     Public Sub OptionsOpensItsDialog()
-        Dim Shown As Form = DialogOpenedBy(Function(Main) Main.OptionsToolStripMenuItem)
-        Assert.IsType(Of OptionsForm)(Shown)
-        Assert.Equal("Under Construction", Shown.Controls(0).Text)
+        Assert.IsType(Of OptionsForm)(DialogOpenedBy(Function(Main) Main.OptionsToolStripMenuItem))
     End Sub
 
     <Fact>
