@@ -59,7 +59,7 @@ Public Class TabControlForm
         NextTabPage.Text = IO.Path.GetFileName(File)
         NextTabPage.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-        Dim Extension As String = IO.Path.GetExtension(File)
+        Dim Extension As String = IO.Path.GetExtension(File).ToLower()
 
         If Extension = ".html" Then
             If IsNew Then
@@ -165,7 +165,7 @@ Public Class TabControlForm
 
     Private Sub SetupHTMLProject()
         'Adds a matching CSS style sheet to a new HTML file.
-        If IO.Path.GetExtension(Files(CurrentIndex)) = ".html" Then
+        If IO.Path.GetExtension(Files(CurrentIndex)).ToLower() = ".html" Then
             Dim FileName As String = IO.Path.GetFileNameWithoutExtension(Files(CurrentIndex))
             ' Keeps everything before the last directory separator, so "C:\site\index.html" gives
             ' "C:\site\indexstyle.css", and "/site/index.html" gives "/site/indexstyle.css".
@@ -259,7 +259,7 @@ Public Class TabControlForm
             sw.Close()
 
             'If the current extention is for a CSS file go to the previous file and refresh it.
-            If IO.Path.GetExtension(Files(CurrentIndex)) = ".css" Then
+            If IO.Path.GetExtension(Files(CurrentIndex)).ToLower() = ".css" Then
                 Try
                     WebBrowsers(CurrentIndex - 1).Navigate(Files(CurrentIndex - 1))
                 Catch ex As Exception
