@@ -283,6 +283,7 @@ Public Class TabControlForm
             Try
                 SaveText()
             Catch ex2 As Exception
+                MessageBox.Show(ex2.Message, "File not saved")
             End Try
         End Try
     End Sub
