@@ -310,7 +310,9 @@ Public Class TabControlForm
             ' Focus leaves the page first: under Mono, removing the page that holds the focused
             ' box throws before the selection, and with it CurrentIndex, moves on.
             FilesTabControl.Focus()
+            Dim Page As TabPage = FilesTabControl.TabPages(CurrentIndex)
             FilesTabControl.TabPages.RemoveAt(CurrentIndex)
+            Page.Dispose()
             If FilesTabControl.TabPages.Count = 0 Then
                 FilesTabControl.Visible = False
             End If
@@ -323,6 +325,10 @@ Public Class TabControlForm
         'Closes all open files.
         Try
             FilesTabControl.TabPages.Clear()
+            ' Each box's parent is its tab page; disposing it frees the box and browser too.
+            For Each Box In RichTextBoxes
+                Box.Parent.Dispose()
+            Next
             Files.Clear()
             RichTextBoxes.Clear()
             WebBrowsers.Clear()
