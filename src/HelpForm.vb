@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Empty partial half; the label and layout come from InitializeComponent.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 ''' <summary>
 ''' In-memory values only; nothing in this class saves them, unlike My.Settings.
 ''' </summary>
