@@ -22,18 +22,18 @@ Public Class TabControlForm
         'Loads all program settings.
         If IO.File.Exists("ProgramSettings.txt") = True Then
             Dim sr As New IO.StreamReader("ProgramSettings.txt")
-            Dim Temp As New List(Of String)
+            Dim SettingsLines As New List(Of String)
 
             While Not sr.EndOfStream
-                Temp.Add(sr.ReadLine())
+                SettingsLines.Add(sr.ReadLine())
             End While
 
             sr.Close()
             ' An unrecognised colour name gives a colour whose ARGB value is zero rather than an
             ' error.
-            Settings.BackColor = Color.FromName(Temp(0))
-            Settings.ForeColor = Color.FromName(Temp(1))
-            Settings.WordWrap = Temp(2)
+            Settings.BackColor = Color.FromName(SettingsLines(0))
+            Settings.ForeColor = Color.FromName(SettingsLines(1))
+            Settings.WordWrap = SettingsLines(2)
         End If
 
         Me.Text = "HTML Live View - " & Settings.Version
@@ -213,15 +213,15 @@ Public Class TabControlForm
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         'Displays a window to add a new file and appends it to the current open files.
-        Dim SaveWindow As New OpenFileDialog
-        SaveWindow.Filter = "HTMLS Files (*.html;*.css)|*.html;*.css"
-        SaveWindow.FileName = "*.html"
-        SaveWindow.Title = "Choose a file to save to."
-        Dim Result As DialogResult = SaveWindow.ShowDialog()
+        Dim OpenWindow As New OpenFileDialog
+        OpenWindow.Filter = "HTMLS Files (*.html;*.css)|*.html;*.css"
+        OpenWindow.FileName = "*.html"
+        OpenWindow.Title = "Choose a file to save to."
+        Dim Result As DialogResult = OpenWindow.ShowDialog()
 
-        If Result <> Windows.Forms.DialogResult.Cancel And SaveWindow.FileName <> "*.html" Then
+        If Result <> Windows.Forms.DialogResult.Cancel And OpenWindow.FileName <> "*.html" Then
             FilesTabControl.Visible = True
-            Files.Add(SaveWindow.FileName)
+            Files.Add(OpenWindow.FileName)
             NewPage(Files(Files.Count - 1), False)
             CurrentIndex = FilesTabControl.TabPages.Count - 1
             IsLoading = False
@@ -241,9 +241,9 @@ Public Class TabControlForm
             Box.Size = New Size(FilesTabControl.Size.Width / 2 - 5, FilesTabControl.Size.Height - 35)
         Next
 
-        For Each Box In WebBrowsers
-            Box.Size = New Size(FilesTabControl.Size.Width / 2 - 10, FilesTabControl.Size.Height - 35)
-            Box.Location = New Point(Box.Size.Width + 10, 0)
+        For Each Browser In WebBrowsers
+            Browser.Size = New Size(FilesTabControl.Size.Width / 2 - 10, FilesTabControl.Size.Height - 35)
+            Browser.Location = New Point(Browser.Size.Width + 10, 0)
         Next
     End Sub
 
